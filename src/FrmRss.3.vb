@@ -7,11 +7,11 @@ Imports System.Threading
 Partial Public Class Frmrss
     Inherits System.Windows.Forms.Form
 
-    Private Sub SearchToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SearchToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchToolStripMenuItem.Click
         System.Diagnostics.Process.Start("http://www.rssvendor.example/doudourss/research.aspx")
     End Sub
 
-    Private Sub 在线升级UToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 在线升级UToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 在线升级UToolStripMenuItem.Click
         Dim updatexmlpath As String = ""
         updatedataset.Clear()
         Try
@@ -106,7 +106,7 @@ Partial Public Class Frmrss
 
     End Function
 
-    Private Sub 设置SToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 设置SToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 设置SToolStripMenuItem.Click
         Dim frmset As New Frmset
         frmset.ShowInTaskbar = False
         frmset.StartPosition = FormStartPosition.CenterScreen
@@ -159,20 +159,20 @@ Partial Public Class Frmrss
     End Sub
 
    
-    Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         Dim frmset As New Frmset
         frmset.ShowInTaskbar = False
         frmset.StartPosition = FormStartPosition.CenterScreen
         frmset.ShowDialog()
     End Sub
    
-    Private Sub ToolStripButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton6.Click
 
         System.Diagnostics.Process.Start("http://www.rssvendor.example/doudourss/help.aspx")
 
     End Sub
 
-    Private Sub 设置ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 设置ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 设置ToolStripMenuItem.Click
         Dim frmset As New Frmset
         frmset.ShowInTaskbar = False
         frmset.StartPosition = FormStartPosition.CenterScreen
@@ -180,7 +180,7 @@ Partial Public Class Frmrss
     End Sub
 
     
-    Private Sub 属性ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 属性ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 属性ToolStripMenuItem1.Click
         Try
             pcid = -1
             pcid = Int(gets(TreeView1.SelectedNode.Tag, 3))
@@ -200,7 +200,7 @@ Partial Public Class Frmrss
         End Try
     End Sub
 
-    Private Sub ToolStripButton24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton24.Click
         If ToolStripTextBox1.Text.Trim <> "" Then
             Dim SQLs As String = "select * from rssitem where title like '%" & Trim(ToolStripTextBox1.Text).Replace("'", "''") & "%' order by pubdate desc"
             Dim Dss As New DataSet

@@ -237,11 +237,42 @@ Partial Public Class Frmrss
         loadandsaveitem(pid)
         ToolStripStatusLabel1.Text = "完成"
     End Sub
+    '读取rss到缓存，并效验
+    Private Sub loadxmltocache(ByVal url As String)
+        Dim xd As New XmlDocument
+        Try
+            xd.Load(url)
+            If xd.SelectSingleNode("/rss/channel") Is Nothing Then
+                Throw New XmlException("not rss")
+            End If
+            SaveTextFile(Application.StartupPath & "~doc.xml", xd.DocumentElement.OuterXml)
+        Catch ex As Exception
+            ' The cache of the channel read before must not be stored under this one.
+            File.Delete(Application.StartupPath & "~doc.xml")
+            MessageBox.Show("网络不通或者服务器地址有误，请核对后重试！", _
+                   "信息提示", _
+                   System.Windows.Forms.MessageBoxButtons.OK, _
+                   MessageBoxIcon.Error, _
+                   MessageBoxDefaultButton.Button1)
+        End Try
+    End Sub
+    '加载相关网站信息
+    Private Sub loadtitle()
+        Dim xd As New XmlDocument
+        Try
+            xd.Load(Application.StartupPath & "~doc.xml")
+            Dim xn As XmlNode = xd.SelectSingleNode("/rss/channel")
+            TabPage3.Text = Trim(xn("title").InnerText)
+            WebBrowser1.DocumentText = formatHtml("<h3>" & xn("title").InnerXml & "</h3><p><a href=""" & _
+                xn("link").InnerText & """>" & xn("link").InnerText & "</a></p><p>" & xn("description").InnerText & "</p>")
+        Catch ex As Exception
+        End Try
+    End Sub
 
 #End Region
 
 #Region "滑鼠单击单条纪录"
-    Private Sub ListView1_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ListView1_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseUp
         If e.Button = MouseButtons.Left Then
             If Me.ListView1.SelectedItems.Count > 0 Then
                 listitem = ListView1.SelectedItems(0)
@@ -251,7 +282,7 @@ Partial Public Class Frmrss
             End If
         End If
     End Sub
-    Private Sub ListView1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ListView1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.SelectedIndexChanged
         s11 = ""
         Dim myid As String
         Dim myurl As String
@@ -298,7 +329,7 @@ Partial Public Class Frmrss
 
 
     ''添加分组
-    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click, 新增分组ToolStripMenuItem.Click
         ''判断
         Try
             ' pcid is reset to -1 first, so a failed parse swallowed by the Catch leaves -1 rather
@@ -330,7 +361,7 @@ Partial Public Class Frmrss
 
     End Sub
     ''添加频道
-    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
         Try
             pcid = -1
             pcid = Int(gets(TreeView1.SelectedNode.Tag, 0))
@@ -356,7 +387,7 @@ Partial Public Class Frmrss
     End Sub
 
     ''删除分组,频道
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click, 删除ToolStripMenuItem.Click, 删除ToolStripMenuItem1.Click
         If MessageBox.Show("您确信要删除该记录?", _
             "信息提示", _
             System.Windows.Forms.MessageBoxButtons.OKCancel, _
@@ -382,7 +413,7 @@ Partial Public Class Frmrss
     End Sub
 
     ''退出程序
-    Private Sub ToolStripButton7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton7.Click
         If MessageBox.Show("您确信要退出本程序？", _
             "退出程序", _
             System.Windows.Forms.MessageBoxButtons.OKCancel, _
@@ -397,7 +428,7 @@ Partial Public Class Frmrss
         End If
     End Sub
     ''修改记录
-    Private Sub 属性ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 属性ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 属性ToolStripMenuItem.Click
         ' Editing is refused for any node without children, including a group that is still empty.
         If TreeView1.SelectedNode.Nodes.Count > 0 Then
             pcid = -1
@@ -434,7 +465,7 @@ Partial Public Class Frmrss
 
 #End Region
 #Region "地址按钮"
-    Private Sub ToolStripComboBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub ToolStripComboBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ToolStripComboBox1.KeyPress
 
         Dim keycode As Short
         keycode = Asc(e.KeyChar)
@@ -446,7 +477,7 @@ Partial Public Class Frmrss
             e.Handled = True
         End If
     End Sub
-    Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' While flag is False, address changes do not navigate.
         If flag = False Then Exit Sub
 
@@ -487,9 +518,49 @@ Partial Public Class Frmrss
 #End Region
 
 #Region "浏览器按钮"
+    ' 新建一个标签页及WebBrowser对象
+    Private Sub Create_a_new_tab(ByVal title As String)
+        Dim tabpagefds As New TabPage(title)
+        Dim webpagerfds As New WebBrowser
+        webpagerfds.Dock = DockStyle.Fill
+        tabpagefds.Controls.Add(webpagerfds)
+        TabControl2.TabPages.Add(tabpagefds)
+        Me.tabpages.Add(tabpagefds)
+        Me.webpages.Add(webpagerfds)
+        TabControl2.SelectedTab = tabpagefds
+        thiswebpage = webpagerfds
+        current_tab_count += 1
+    End Sub
+    ' 在当前WebBrowser中打开地址
+    Private Sub go(ByVal url As String)
+        flag = False
+        If Not ToolStripComboBox1.Items.Contains(url) Then
+            ToolStripComboBox1.Items.Add(url)
+        End If
+        ToolStripComboBox1.Text = url
+        flag = True
+        thiswebpage.Navigate(url)
+    End Sub
+    ' 取得当前选取的标签页的WebBrowser对象
+    Private Function GetCurrentWebBrowser() As WebBrowser
+        Return CType(Me.webpages.Item(Me.tabpages.IndexOf(TabControl2.SelectedTab)), WebBrowser)
+    End Function
+    ' 关闭当前标签页
+    Private Sub 关闭ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 关闭ToolStripMenuItem.Click
+        Dim tabpagefds As TabPage = TabControl2.SelectedTab
+        Dim i As Integer = Me.tabpages.IndexOf(tabpagefds)
+        TabControl2.TabPages.Remove(tabpagefds)
+        Me.tabpages.RemoveAt(i)
+        Me.webpages.RemoveAt(i)
+        tabpagefds.Dispose()
+        current_tab_count -= 1
+        thiswebpage = GetCurrentWebBrowser()
+        updatebutton()
+    End Sub
+
     ' 上一页
 
-    Private Sub ToolStripButton13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton13.Click
 
         ' 取得当前选取的标签页及WebBrowser对象
         Try
@@ -508,7 +579,7 @@ Partial Public Class Frmrss
 
     End Sub
     ' 下一页
-    Private Sub ToolStripButton14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton14.Click
         ' 取得当前选取的标签页及WebBrowser对象
         Try
             Dim webpagerfds As WebBrowser = GetCurrentWebBrowser()
@@ -528,7 +599,7 @@ Partial Public Class Frmrss
 
     End Sub
     ' 重读
-    Private Sub ToolStripButton15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton15.Click, 刷新ToolStripMenuItem.Click
         ' 取得当前选取的标签页及WebBrowser对象
         Try
             Dim webpagerfds As WebBrowser = GetCurrentWebBrowser()
@@ -547,7 +618,7 @@ Partial Public Class Frmrss
 #End Region
 
 #Region "向上、下翻条目"
-    Private Sub ToolStripButton11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton11.Click
         Dim i, j As Integer
         Dim s11fds As ListViewItem
         j = 0
@@ -568,7 +639,7 @@ Partial Public Class Frmrss
             ListView1.Items(j + 1).BackColor = Color.Yellow
         End If
     End Sub
-    Private Sub ToolStripButton10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton10.Click
         Dim j, i As Integer
         Dim s11fds As ListViewItem
         For Each s11fds In ListView1.Items
@@ -590,7 +661,7 @@ Partial Public Class Frmrss
 #End Region
 
 #Region "保存网页内容"
-    Private Sub ToolStripButton9_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton9_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton9.Click
         Dim sTxt As String
         Dim fs As StreamWriter
         Dim StringContent As String
@@ -623,7 +694,7 @@ Partial Public Class Frmrss
 #End Region
 
 
-    Private Sub TreeView2_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs)
+    Private Sub TreeView2_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView2.AfterSelect
         gettree2sub(gets(e.Node.Tag, 0), e.Node)
     End Sub
     Private Sub gettree2sub(ByVal val As Integer, ByVal node As TreeNode)
@@ -656,5 +727,70 @@ Partial Public Class Frmrss
             node.Expand()
         End If
 
+    End Sub
+
+    Private Sub Frmrss_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        Dim root As New TreeNode("我的频道")
+        root.Tag = "0|分组||0"
+        root.ContextMenuStrip = teamMenu
+        TreeView1.Nodes.Add(root)
+        getsub(0, root)
+        root = New TreeNode("我的收藏")
+        root.Tag = "0|分组||0"
+        TreeView2.Nodes.Add(root)
+        gettree2sub(0, root)
+        Me.tabpages.Add(TabPage3)
+        Me.webpages.Add(WebBrowser1)
+        thiswebpage = WebBrowser1
+        current_tab_count = 1
+        flag = True
+        ' Frmset keeps the check-at-start setting under this key.
+        Dim regkey As Microsoft.Win32.RegistryKey
+        regkey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\\doudourss")
+        If regkey IsNot Nothing AndAlso regkey.GetValue("update") = "1" Then
+            loadupdate()
+        End If
+    End Sub
+    Private Sub TreeView1_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
+        If gets(e.Node.Tag, 1) = "频道" Then
+            address = gets(e.Node.Tag, 2)
+            title = e.Node.Text
+            loadrss(gets(e.Node.Tag, 0))
+        Else
+            getsub(gets(e.Node.Tag, 0), e.Node)
+        End If
+    End Sub
+    Private Sub getsub(ByVal val As Integer, ByVal node As TreeNode)
+        node.Nodes.Clear()
+        Dim OLECMD As New OleDb.OleDbCommand("Select rssname,ID,url,pclassid,type From rss where pclassid=?")
+        OLECMD.Parameters.AddWithValue("pclassid", val)
+        For Each dr As DataRow In RunQuery(OLECMD).Tables(0).Rows
+            Dim Nd As New TreeNode(dr.Item("rssname").ToString)
+            ' Same Tag layout as the favourites tree: "id|type|url|pclassid".
+            Nd.Tag = dr.Item("id").ToString & "|" & dr.Item("type").ToString & _
+                "|" & dr.Item("url").ToString & "|" & dr.Item("pclassid").ToString
+            If dr.Item("type").ToString = "分组" Then
+                Nd.ContextMenuStrip = teamMenu
+            Else
+                Nd.ContextMenuStrip = channelmenu
+            End If
+            node.Nodes.Add(Nd)
+        Next
+        node.Expand()
+    End Sub
+    ' The dialogs set reflash when they saved; the group they changed is then reloaded.
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        If reflash Then
+            If editenable Then
+                getsub(pcid, TreeView1.SelectedNode.Parent)
+            Else
+                getsub(pcid, TreeView1.SelectedNode)
+            End If
+        ElseIf Application.OpenForms.Count > 1 Then
+            Exit Sub
+        End If
+        reflash = False
+        editenable = False
+        Timer1.Enabled = False
     End Sub
 End Class

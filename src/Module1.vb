@@ -33,7 +33,7 @@ Module Module1
         myconn.Open()
 
         Dim fm As New Frmrss()
-        fm.Show()
+        Application.Run(fm)
 
     End Sub
 

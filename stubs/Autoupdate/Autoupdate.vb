@@ -1,0 +1,14 @@
+' Stand-in for Autoupdate.exe, the maker's updater, which is not to be had. The program starts it
+' after closing itself; this one lists the files named in temp_download/update.xml beside it and
+' exits, downloading and replacing nothing.
+Imports System.IO
+
+Module Autoupdate
+    Sub Main()
+        Dim ds As New DataSet
+        ds.ReadXml(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "temp_download", "update.xml"))
+        For Each dr As DataRow In ds.Tables("file").Rows
+            Console.WriteLine(dr("target").ToString & " " & dr("version").ToString)
+        Next
+    End Sub
+End Module
