@@ -6,7 +6,7 @@ Imports System.IO
 ''' Runs the program's forms in a message loop and answers the dialogs that they open from a timer.
 ''' </summary>
 Module Ui
-    ''' <summary>The texts of the message boxes that were answered, in order.</summary>
+    ''' <summary>The texts of the message boxes, and the class names of the other dialogs, that were answered.</summary>
     Public Said As New List(Of String)
     Private ReadOnly answers As New Queue(Of Action(Of Form))
 
@@ -51,33 +51,49 @@ Module Ui
 
     ''' <summary>
     ''' Shows the form, runs body once it is shown, then closes it. A dialog with no answer queued is
-    ''' cancelled, so that a test never hangs.
+    ''' cancelled, so that a test never hangs; an exception in body or in a handler fails the test.
     ''' </summary>
     Public Sub Run(ByVal f As Form, ByVal body As Action)
         Said.Clear()
+        Dim failure As Exception = Nothing
         Dim t As New Timer With {.Interval = 50}
+        Dim pending As Boolean = False
+        Dim dialogs As New List(Of Form)
         AddHandler t.Tick, Sub()
-                               For Each d As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If Not d.Modal Then Continue For
-                                   Dim text = d.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                   If text IsNot Nothing Then Said.Add(CStr(text.GetValue(d)))
-                                   If answers.Count > 0 Then answers.Dequeue()(d) Else d.DialogResult = DialogResult.Cancel
-                               Next
+                               Dim d As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Modal)
+                               If d Is Nothing Or pending Then Return
+                               Dim text = d.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                               Said.Add(If(text Is Nothing, d.GetType().Name, CStr(text.GetValue(d))))
+                               dialogs.Add(d)
+                               Dim answer As Action(Of Form) = If(answers.Count > 0, answers.Dequeue(), Sub(x) x.DialogResult = DialogResult.Cancel)
+                               ' Posted, so that a dialog the answer opens is answered by a later tick.
+                               pending = True
+                               d.BeginInvoke(Sub()
+                                                 pending = False
+                                                 answer(d)
+                                             End Sub)
                            End Sub
+        Dim failed As Threading.ThreadExceptionEventHandler = Sub(s, e) failure = If(failure, e.Exception)
+        AddHandler Application.ThreadException, failed
         AddHandler f.Shown, Sub()
                                 t.Start()
                                 Try
                                     body()
-                                Finally
-                                    If Not f.IsDisposed Then f.Close()
+                                Catch ex As Exception
+                                    failure = If(failure, ex)
                                 End Try
+                                If Not f.IsDisposed Then f.Close()
                             End Sub
         Try
             Application.Run(f)
         Finally
             t.Stop()
             answers.Clear()
+            RemoveHandler Application.ThreadException, failed
+            ' A closed dialog is not disposed, and Mono's finalizer fails on an undisposed form.
+            dialogs.ForEach(Sub(d) d.Dispose())
         End Try
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
     ''' <summary>Lets the message loop run, so that the form's own timers tick.</summary>
