@@ -5,8 +5,10 @@ Imports System.IO
 
 Module Autoupdate
     Sub Main()
+        ' The program starts this file by a path with a backslash before its name.
+        Dim folder As String = Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location.Replace("\", "/"))
         Dim ds As New DataSet
-        ds.ReadXml(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "temp_download", "update.xml"))
+        ds.ReadXml(Path.Combine(folder, "temp_download", "update.xml"))
         For Each dr As DataRow In ds.Tables("file").Rows
             Console.WriteLine(dr("target").ToString & " " & dr("version").ToString)
         Next

@@ -76,7 +76,6 @@ Module Ui
         Dim failed As Threading.ThreadExceptionEventHandler = Sub(s, e) failure = If(failure, e.Exception)
         AddHandler Application.ThreadException, failed
         AddHandler f.Shown, Sub()
-                                t.Start()
                                 Try
                                     body()
                                 Catch ex As Exception
@@ -84,6 +83,7 @@ Module Ui
                                 End Try
                                 If Not f.IsDisposed Then f.Close()
                             End Sub
+        t.Start()
         Try
             Application.Run(f)
         Finally
