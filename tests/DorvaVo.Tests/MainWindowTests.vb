@@ -1,6 +1,6 @@
 Public Class MainWindowTests
     Private Const Rows As String = "insert into rss(rssname,url,type,pclassid) values('科技','','分组',0),('示例','nofeed.xml','频道',1);" &
-        "insert into favorite(favoriteName,url,pclassid,type) values('收藏','http://127.0.0.1/',0,'频道')"
+        "insert into favorite(favoriteName,url,pclassid,type) values('常用','',0,'分组'),('收藏','http://127.0.0.1/',1,'频道')"
 
     <Fact>
     Public Sub StartShowsGroupsChannelsAndFavourites()
@@ -12,7 +12,9 @@ Public Class MainWindowTests
                    f.TreeView1.SelectedNode = root.Nodes(0)
                    Assert.Equal({"示例"}, Names(root.Nodes(0)))
                    Assert.Equal("2|频道|nofeed.xml|1", root.Nodes(0).Nodes(0).Tag)
-                   Assert.Equal({"收藏"}, Names(f.TreeView2.Nodes(0)))
+                   Assert.Equal({"常用"}, Names(f.TreeView2.Nodes(0)))
+                   f.TreeView2.SelectedNode = f.TreeView2.Nodes(0).Nodes(0)
+                   Assert.Equal({"收藏"}, Names(f.TreeView2.Nodes(0).Nodes(0)))
                End Sub)
     End Sub
 

@@ -92,4 +92,33 @@ Public Class ReadingTests
                    Assert.Equal({"一|甲|03/05/2024 10:00:00"}, Listed(f))
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub PickingAnAddressOpensItInANewTab()
+        Dim f = Opened()
+        Run(f, Sub()
+                   f.ToolStripComboBox1.Items.Add("http://127.0.0.1/页")
+                   f.ToolStripComboBox1.SelectedIndex = 0
+                   Assert.Equal("http://127.0.0.1/页", f.TabControl2.SelectedTab.Text)
+                   Assert.Equal(2, f.TabControl2.TabPages.Count)
+                   f.ToolStripButton15.PerformClick()
+                   f.ToolStripButton13.PerformClick()
+                   f.ToolStripButton14.PerformClick()
+               End Sub)
+        Assert.Empty(Said)
+    End Sub
+
+    <Fact>
+    Public Sub SavingThePageWritesTheChosenFile()
+        Dim f = Opened()
+        Dim saved As String = Application.StartupPath & "/page.htm"
+        File.Delete(saved)
+        Run(f, Sub()
+                   f.SaveFileDialog1.FileName = saved
+                   Reply(Sub(d) d.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick())
+                   f.ToolStripButton9.PerformClick()
+               End Sub)
+        ' Mono's WebBrowser has no engine, so the page's text is empty.
+        Assert.True(File.Exists(saved))
+    End Sub
 End Class
