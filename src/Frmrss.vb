@@ -256,7 +256,7 @@ Partial Public Class Frmrss
         '
         'ToolStrip2
         '
-        Me.ToolStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton13, Me.ToolStripButton14, Me.ToolStripButton15, Me.ToolStripSeparator8, Me.ToolStripButton10, Me.ToolStripButton11, Me.ToolStripSeparator9, Me.ToolStripButton9, Me.ToolStripSeparator7, Me.ToolStripLabel1, Me.ToolStripComboBox1, Me.ToolStripSeparator18, Me.ToolStripTextBox1, Me.ToolStripButton24})
+        Me.ToolStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton13, Me.ToolStripButton14, Me.ToolStripButton15, Me.ToolStripSeparator8, Me.ToolStripButton10, Me.ToolStripButton11, Me.ToolStripSeparator9, Me.ToolStripButton9, Me.ToolStripSeparator7, Me.ToolStripLabel1, Me.ToolStripComboBox1, Me.ToolStripSeparator18, Me.ToolStripButton24, Me.ToolStripTextBox1})
         Me.ToolStrip2.Location = New System.Drawing.Point(0, 49)
         Me.ToolStrip2.Name = "ToolStrip2"
         Me.ToolStrip2.Size = New System.Drawing.Size(1000, 25)
@@ -327,6 +327,8 @@ Partial Public Class Frmrss
         '
         'ToolStripTextBox1
         '
+        ' Mono lays a text box out with no width, so it stands last on the strip.
+        Me.ToolStripTextBox1.AutoSize = False
         Me.ToolStripTextBox1.Name = "ToolStripTextBox1"
         Me.ToolStripTextBox1.Size = New System.Drawing.Size(120, 25)
         '
