@@ -94,13 +94,16 @@ Public Class ReadingTests
     End Sub
 
     <Fact>
-    Public Sub PickingAnAddressOpensItInANewTab()
+    Public Sub PickingOrEnteringAnAddressOpensItInANewTab()
         Dim f = Opened()
         Run(f, Sub()
                    f.ToolStripComboBox1.Items.Add("http://127.0.0.1/页")
                    f.ToolStripComboBox1.SelectedIndex = 0
                    Assert.Equal("http://127.0.0.1/页", f.TabControl2.SelectedTab.Text)
                    Assert.Equal(2, f.TabControl2.TabPages.Count)
+                   f.ToolStripComboBox1.Text = "http://127.0.0.1/另"
+                   f.ToolStripComboBox1.GetType().GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.ToolStripComboBox1, {New KeyPressEventArgs(ChrW(13))})
+                   Assert.Equal("http://127.0.0.1/另", f.TabControl2.SelectedTab.Text)
                    f.ToolStripButton15.PerformClick()
                    f.ToolStripButton13.PerformClick()
                    f.ToolStripButton14.PerformClick()
