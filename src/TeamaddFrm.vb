@@ -25,16 +25,9 @@ Public Class TeamaddFrm
             MessageBox.Show("请输入分组名称", "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             Exit Sub
         End If
-        Dim cmd As OleDb.OleDbCommand
-        If edit Then
-            cmd = New OleDb.OleDbCommand("update rss set rssname=? where id=?", myconn)
-            cmd.Parameters.AddWithValue("rssname", Trim(TextBox1.Text))
-            cmd.Parameters.AddWithValue("id", mid)
-        Else
-            cmd = New OleDb.OleDbCommand("insert into rss(rssname,type,pclassid) values(?,'分组',?)", myconn)
-            cmd.Parameters.AddWithValue("rssname", Trim(TextBox1.Text))
-            cmd.Parameters.AddWithValue("pclassid", mpid)
-        End If
+        Dim cmd As New OleDb.OleDbCommand(IIf(edit, "update rss set rssname=? where id=?", "insert into rss(rssname,type,pclassid) values(?,'分组',?)"), myconn)
+        cmd.Parameters.AddWithValue("rssname", Trim(TextBox1.Text))
+        cmd.Parameters.AddWithValue("id", IIf(edit, mid, mpid))
         cmd.ExecuteNonQuery()
         reflash = True
         Me.Close()
