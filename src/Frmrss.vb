@@ -327,8 +327,8 @@ Partial Public Class Frmrss
         '
         'ToolStripTextBox1
         '
-        ' Mono lays a text box out with no width, so it stands last on the strip.
-        Me.ToolStripTextBox1.AutoSize = False
+        ' Mono sizes the box from its text, so it is given a minimum width.
+        Me.ToolStripTextBox1.TextBox.MinimumSize = New System.Drawing.Size(120, 0)
         Me.ToolStripTextBox1.Name = "ToolStripTextBox1"
         Me.ToolStripTextBox1.Size = New System.Drawing.Size(120, 25)
         '

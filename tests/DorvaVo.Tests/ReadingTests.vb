@@ -84,6 +84,7 @@ Public Class ReadingTests
     Public Sub SearchListsItemsWhoseTitleHoldsTheText()
         Dim f = Opened()
         Run(f, Sub()
+                   Assert.True(f.ToolStripTextBox1.TextBox.Width >= 100)
                    SelectChannel(f, 0)
                    f.ToolStripButton24.PerformClick()
                    Assert.Equal(2, f.ListView1.Items.Count)
