@@ -70,6 +70,7 @@ Partial Public Class Frmrss
                             chkupdatemethod()
                             Exit Sub
                         Else
+                            curversion = updatedataset.Tables("file").Rows(i).Item("version")
                             alldownloadbyte = alldownloadbyte + updatedataset.Tables("file").Rows(i).Item("filelength")
                         End If
                     Else

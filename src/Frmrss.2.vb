@@ -72,11 +72,11 @@ Partial Public Class Frmrss
                 ritem.pubDate = ""
             End If
             If ritem.pubDate <> "" And ritem.link <> "" Then
-                ' pubDate is expected in the form "Day, DD Mon YYYY HH:MM:SS zone". Index 5 skips
-                ' the five characters "Day, ", and the next 20 characters are "DD Mon YYYY
-                ' HH:MM:SS". The zone is dropped, so times are compared as written.
-                ss = ritem.pubDate.Substring(5, 20)
-                pubdate = DateTime.Parse(ss)
+                ' The date is read as "D Mon YYYY HH:MM[:SS]" from pubDate, or as
+                ' "YYYY-MM-DD[THH:MM[:SS]]" from dc:date. The zone is dropped, so times are compared
+                ' as written. An unreadable date counts as the oldest, so the item is skipped.
+                ss = System.Text.RegularExpressions.Regex.Match(ritem.pubDate, "\d{1,2} \w{3} \d{4} \d{1,2}:\d{2}(:\d{2})?|\d{4}-\d{2}-\d{2}(T\d{2}:\d{2}(:\d{2})?)?").Value
+                If Not DateTime.TryParse(ss, pubdate) Then pubdate = Date.MinValue
                 ' Only items newer than the channel's stored updatetime are inserted. This check
                 ' is what keeps items already stored from being added again, and an item with
                 ' exactly the stored time is skipped.
@@ -356,7 +356,8 @@ Partial Public Class Frmrss
             End If
 
         Catch ex As Exception
-
+            ' No node is selected.
+            MessageBox.Show("请选择相应分组", "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         End Try
 
     End Sub
@@ -381,7 +382,8 @@ Partial Public Class Frmrss
             End If
 
         Catch ex As Exception
-
+            ' No node is selected.
+            MessageBox.Show("请选择相应分组", "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         End Try
 
     End Sub
@@ -429,8 +431,8 @@ Partial Public Class Frmrss
     End Sub
     ''修改记录
     Private Sub 属性ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 属性ToolStripMenuItem.Click
-        ' Editing is refused for any node without children, including a group that is still empty.
-        If TreeView1.SelectedNode.Nodes.Count > 0 Then
+        ' Editing is refused when no node is selected.
+        If Not TreeView1.SelectedNode Is Nothing Then
             pcid = -1
             ' Editing passes the parent id (field 3) as pcid, while adding passes the node's own
             ' id (field 0).
@@ -676,15 +678,14 @@ Partial Public Class Frmrss
                     Exit Sub
                 End If
                 fs = New StreamWriter(SaveFileDialog1.FileName)
-                ' Every bare LF becomes CRLF, and an existing CRLF becomes CR CR LF. For example,
-                ' "a" CR LF "b" is written as "a" CR CR LF "b".
-                StringContent = sTxt.Replace(vbLf, vbCrLf)
+                ' Every bare LF becomes CRLF, and an existing CRLF stays as it is.
+                StringContent = sTxt.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
                 fs.Write(StringContent)
                 fs.Close()
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("保存失败，请稍后再试。", "信息提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
 

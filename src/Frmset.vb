@@ -16,6 +16,7 @@ Public Class Frmset
         Else
             regkey.SetValue("update", "0")
         End If
+        regkey.Close()
 
         regkey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
         If CheckBox2.Checked = True Then
@@ -29,6 +30,7 @@ Public Class Frmset
             ' off.
             regkey.SetValue("doudourssrun", "")
         End If
+        regkey.Close()
         MessageBox.Show("设置完成！", "信息提示", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         Me.Close()
     End Sub
@@ -56,6 +58,7 @@ Public Class Frmset
             regkey.SetValue("update", "0")
             '子键已创建
         End If
+        regkey.Close()
 
         regkey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
         If regkey IsNot Nothing Then
@@ -66,11 +69,12 @@ Public Class Frmset
                 CheckBox2.Checked = False
             End If
         Else
-            ' The entry is written here, but the checkbox keeps its designer default of unchecked.
+            ' The key is made with the entry empty, which matches the unchecked box.
             regkey = Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
-            regkey.SetValue("doudourssrun", Application.StartupPath & "\startup.exe")
+            regkey.SetValue("doudourssrun", "")
             '子键已创建
         End If
+        regkey.Close()
     End Sub
 
     Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click

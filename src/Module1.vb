@@ -38,8 +38,8 @@ Module Module1
     End Sub
 
     ''' <summary>
-    ''' Clears ds, then fills the named table. Errors show a message box and are not rethrown. No
-    ''' value is ever assigned, so the result is False.
+    ''' Clears ds, then fills the named table. Errors show a message box and are not rethrown; the
+    ''' result is True only when the table was filled.
     ''' </summary>
     Public Function ExecuteSQL(ByVal SQL As String, ByVal table As String, ByVal ds As DataSet) As Boolean
         Try
@@ -47,6 +47,7 @@ Module Module1
             ' The adapter builds its own connection from commstring instead of using myconn.
             ADOcmd = New OleDbDataAdapter(SQL, commstring)
             ADOcmd.Fill(ds, table)
+            ExecuteSQL = True
         Catch
             MsgBox(Err.Description)
         End Try
@@ -72,12 +73,11 @@ Module Module1
             ' where id=1".
             s = s & sql
         End If
-        ExecuteSQL(s, "dsbase", ds)
+        If Not ExecuteSQL(s, "dsbase", ds) Then Exit Sub
         With dv
             .DataSource = Nothing
             ' Only columns already defined on the grid are shown.
             .AutoGenerateColumns = False
-            ' A failed query leaves ds with no tables, so this line throws.
             .DataSource = ds.Tables(0).DefaultView
         End With
     End Sub

@@ -17,6 +17,8 @@ Public Class DataTests
         grid.Columns(0).DataPropertyName = "rssname"
         filllistview(" where type='分组'", "select * from rss", grid)
         Assert.Equal(1, CType(grid.DataSource, DataView).Count)
+        Run(New Form, Sub() filllistview("", "select * from nowhere", grid))
+        Assert.Equal(1, Said.Count)
         Assert.Null(getdr("select nothing from nowhere"))
     End Sub
 End Class

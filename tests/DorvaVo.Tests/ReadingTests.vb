@@ -47,6 +47,18 @@ Public Class ReadingTests
     End Sub
 
     <Fact>
+    Public Sub ItemDatesAreReadInEachFormAndAnUnreadableOneIsSkipped()
+        Dim f = Opened()
+        WriteFeed("一", "5", "", "二", "06", "", "三", "07", "")
+        File.WriteAllText(Feed, File.ReadAllText(Feed).Replace("5 Mar 2024 10:00:00 GMT", "5 Mar 2024 10:00:00 +0800").Replace(
+            "<pubDate>Tue, 06 Mar 2024 10:00:00 GMT</pubDate>", "<dc:date>2024-03-06T10:00:00+08:00</dc:date>").Replace("07 Mar", "99 Mar"))
+        Run(f, Sub()
+                   SelectChannel(f, 0)
+                   Assert.Equal({"二||03/06/2024 10:00:00", "一||03/05/2024 10:00:00"}, Listed(f))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AFeedThatCannotBeReadStoresAndListsNothing()
         Dim f = Opened()
         Run(f, Sub()

@@ -55,7 +55,7 @@ Public Class UpdateTests
                                         f.在线升级UToolStripMenuItem.PerformClick()
                                     End Sub)
                          End Sub)
-        Assert.Equal({"本软件已有最新版，您要将本软件更新到：1.0.0.0版吗?"}, Said)
+        Assert.Equal({"本软件已有最新版，您要将本软件更新到：9.9.9.9版吗?"}, Said)
         Assert.True(f.IsDisposed)
     End Sub
 
