@@ -1,7 +1,5 @@
 Imports System.Xml
-Imports DorvaVo.Module1
 Imports System.Data.OleDb
-Imports DorvaVo.IMp
 Imports System.IO
 Imports System.Threading
 Partial Public Class Frmrss

@@ -2,10 +2,6 @@ Imports System.Xml
 Imports System.IO
 Partial Public Class Frmrss
     Inherits System.Windows.Forms.Form
-#Region " Windows 窗体设计器生成的代码 "
-
-
-#End Region
 
     ' 记录当前TabControl及WebBrowser的数量
 
