@@ -9,7 +9,7 @@ Partial Public Class Frmrss
     Dim thread As System.Threading.Thread  '线程的声明
     Dim address As String '访问地址
     Dim title As String
-    Dim s11 As String = ""
+    Dim itemtitle As String = ""
     Dim flag As Boolean
     ''' <summary>
     ''' This collection is tied to its ListView, so it follows later selection changes instead of

@@ -279,7 +279,7 @@ Partial Public Class Frmrss
         End If
     End Sub
     Private Sub ListView1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.SelectedIndexChanged
-        s11 = ""
+        itemtitle = ""
         Dim myid As String
         Dim myurl As String
         Dim myseinfo As ListViewItem
@@ -287,14 +287,14 @@ Partial Public Class Frmrss
         myurl = ""
         ' With several items selected, the values of the last one win.
         For Each myseinfo In ListView1.SelectedItems
-            s11 = myseinfo.SubItems(1).Text
+            itemtitle = myseinfo.SubItems(1).Text
             myid = gets(myseinfo.Tag, 0)
             myurl = gets(myseinfo.Tag, 1)
         Next
         ToolStripComboBox1.Text = Trim(myurl)
         ' Each selection opens a new tab and marks the item read in the database.
         If myid <> "" And myurl <> "" Then
-            Create_a_new_tab(s11)
+            Create_a_new_tab(itemtitle)
             go(myurl)
             Dim sql As String
             ' Int turns the id into a number, so only a number is placed into the SQL text.
@@ -337,12 +337,12 @@ Partial Public Class Frmrss
             ' of the Tag.
             If gets(nodepublic.Tag, 1) = "分组" Then
                 Timer1.Enabled = True
-                Dim teamaddfds As TeamaddFrm
-                teamaddfds = New TeamaddFrm
-                teamaddfds.edit = False
-                teamaddfds.mpid = Int(gets(TreeView1.SelectedNode.Tag, 0))
-                teamaddfds.ShowInTaskbar = False
-                teamaddfds.ShowDialog()
+                Dim teamaddform As TeamaddFrm
+                teamaddform = New TeamaddFrm
+                teamaddform.edit = False
+                teamaddform.mpid = Int(gets(TreeView1.SelectedNode.Tag, 0))
+                teamaddform.ShowInTaskbar = False
+                teamaddform.ShowDialog()
             Else
                 MessageBox.Show("请选择相应分组", _
                     "错误提示", _
@@ -364,11 +364,11 @@ Partial Public Class Frmrss
             pcid = Int(gets(TreeView1.SelectedNode.Tag, 0))
             If gets(TreeView1.SelectedNode.Tag, 1) = "分组" Then
                 Timer1.Enabled = True
-                Dim channeladdfds As channeladdFrm
-                channeladdfds = New channeladdFrm
-                channeladdfds.mpid = Int(gets(TreeView1.SelectedNode.Tag, 0))
-                channeladdfds.ShowInTaskbar = False
-                channeladdfds.ShowDialog()
+                Dim channeladdform As channeladdFrm
+                channeladdform = New channeladdFrm
+                channeladdform.mpid = Int(gets(TreeView1.SelectedNode.Tag, 0))
+                channeladdform.ShowInTaskbar = False
+                channeladdform.ShowDialog()
             Else
                 MessageBox.Show("请选择相应分组", _
                     "错误提示", _
@@ -437,13 +437,13 @@ Partial Public Class Frmrss
             If gets(nodepublic.Tag, 1) = "分组" Then
                 Timer1.Enabled = True
                 editenable = True
-                Dim teamaddfds As TeamaddFrm
-                teamaddfds = New TeamaddFrm
-                teamaddfds.edit = True
-                teamaddfds.mpid = Int(gets(TreeView1.SelectedNode.Tag, 3))
-                teamaddfds.mid = Int(gets(TreeView1.SelectedNode.Tag, 0))
-                teamaddfds.ShowInTaskbar = False
-                teamaddfds.ShowDialog()
+                Dim teamaddform As TeamaddFrm
+                teamaddform = New TeamaddFrm
+                teamaddform.edit = True
+                teamaddform.mpid = Int(gets(TreeView1.SelectedNode.Tag, 3))
+                teamaddform.mid = Int(gets(TreeView1.SelectedNode.Tag, 0))
+                teamaddform.ShowInTaskbar = False
+                teamaddform.ShowDialog()
             Else
                 MessageBox.Show("请选择相应分组", _
                  "错误提示", _
@@ -479,24 +479,24 @@ Partial Public Class Frmrss
         ' While flag is False, address changes do not navigate.
         If flag = False Then Exit Sub
 
-        Dim tabpagefds As TabPage
-        Dim webpagerfds As WebBrowser
-        webpagerfds = Nothing
+        Dim tabpage As TabPage
+        Dim browser As WebBrowser
+        browser = Nothing
         Dim url As String
 
         Dim flg As Boolean
         flg = False
-        For Each tabpagefds In TabControl2.TabPages
+        For Each tabpage In TabControl2.TabPages
             url = ToolStripComboBox1.Text.Trim
 
             Try
                 ' tabpages and webpages are parallel lists, and a tab's browser sits at the same
                 ' index as the tab. Tabs with no browser or no Url are passed over by the empty
                 ' Catch.
-                webpagerfds = CType(Me.webpages.Item(Me.tabpages.IndexOf(tabpagefds)), WebBrowser)
-                If Not IsNothing(webpagerfds) Then
-                    If webpagerfds.Url.ToString = url Then
-                        TabControl2.SelectedTab = tabpagefds
+                browser = CType(Me.webpages.Item(Me.tabpages.IndexOf(tabpage)), WebBrowser)
+                If Not IsNothing(browser) Then
+                    If browser.Url.ToString = url Then
+                        TabControl2.SelectedTab = tabpage
                         flg = True
                         Exit For
                     End If
@@ -518,15 +518,15 @@ Partial Public Class Frmrss
 #Region "浏览器按钮"
     ' 新建一个标签页及WebBrowser对象
     Private Sub Create_a_new_tab(ByVal title As String)
-        Dim tabpagefds As New TabPage(title)
-        Dim webpagerfds As New WebBrowser
-        webpagerfds.Dock = DockStyle.Fill
-        tabpagefds.Controls.Add(webpagerfds)
-        TabControl2.TabPages.Add(tabpagefds)
-        Me.tabpages.Add(tabpagefds)
-        Me.webpages.Add(webpagerfds)
-        TabControl2.SelectedTab = tabpagefds
-        thiswebpage = webpagerfds
+        Dim tabpage As New TabPage(title)
+        Dim browser As New WebBrowser
+        browser.Dock = DockStyle.Fill
+        tabpage.Controls.Add(browser)
+        TabControl2.TabPages.Add(tabpage)
+        Me.tabpages.Add(tabpage)
+        Me.webpages.Add(browser)
+        TabControl2.SelectedTab = tabpage
+        thiswebpage = browser
         current_tab_count += 1
     End Sub
     ' 在当前WebBrowser中打开地址
@@ -545,12 +545,12 @@ Partial Public Class Frmrss
     End Function
     ' 关闭当前标签页
     Private Sub 关闭ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 关闭ToolStripMenuItem.Click
-        Dim tabpagefds As TabPage = TabControl2.SelectedTab
-        Dim i As Integer = Me.tabpages.IndexOf(tabpagefds)
-        TabControl2.TabPages.Remove(tabpagefds)
+        Dim tabpage As TabPage = TabControl2.SelectedTab
+        Dim i As Integer = Me.tabpages.IndexOf(tabpage)
+        TabControl2.TabPages.Remove(tabpage)
         Me.tabpages.RemoveAt(i)
         Me.webpages.RemoveAt(i)
-        tabpagefds.Dispose()
+        tabpage.Dispose()
         current_tab_count -= 1
         thiswebpage = GetCurrentWebBrowser()
         updatebutton()
@@ -562,9 +562,9 @@ Partial Public Class Frmrss
 
         ' 取得当前选取的标签页及WebBrowser对象
         Try
-            Dim webpagerfds As WebBrowser = GetCurrentWebBrowser()
-            If webpagerfds.CanGoBack Then
-                webpagerfds.GoBack()
+            Dim browser As WebBrowser = GetCurrentWebBrowser()
+            If browser.CanGoBack Then
+                browser.GoBack()
             End If
         Catch ex As Exception
             MessageBox.Show("网络不通或者服务器地址有误，请核对后重试！", _
@@ -580,11 +580,11 @@ Partial Public Class Frmrss
     Private Sub ToolStripButton14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton14.Click
         ' 取得当前选取的标签页及WebBrowser对象
         Try
-            Dim webpagerfds As WebBrowser = GetCurrentWebBrowser()
+            Dim browser As WebBrowser = GetCurrentWebBrowser()
             ' 检测是否可以向前移动
-            If webpagerfds.CanGoForward Then
+            If browser.CanGoForward Then
                 ' 向前移动
-                webpagerfds.GoForward()
+                browser.GoForward()
             End If
         Catch ex As Exception
             MessageBox.Show("网络不通或者服务器地址有误，请核对后重试！", _
@@ -600,8 +600,8 @@ Partial Public Class Frmrss
     Private Sub ToolStripButton15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton15.Click, 刷新ToolStripMenuItem.Click
         ' 取得当前选取的标签页及WebBrowser对象
         Try
-            Dim webpagerfds As WebBrowser = GetCurrentWebBrowser()
-            webpagerfds.Refresh()
+            Dim browser As WebBrowser = GetCurrentWebBrowser()
+            browser.Refresh()
         Catch ex As Exception
             MessageBox.Show("网络不通或者服务器地址有误，请核对后重试！", _
                    "信息提示", _
@@ -618,11 +618,11 @@ Partial Public Class Frmrss
 #Region "向上、下翻条目"
     Private Sub ToolStripButton11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton11.Click
         Dim i, j As Integer
-        Dim s11fds As ListViewItem
+        Dim item As ListViewItem
         j = 0
-        For Each s11fds In ListView1.Items
-            If s11fds.Selected = True Then
-                j = s11fds.Index
+        For Each item In ListView1.Items
+            If item.Selected = True Then
+                j = item.Index
                 Exit For
             End If
         Next
@@ -639,10 +639,10 @@ Partial Public Class Frmrss
     End Sub
     Private Sub ToolStripButton10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton10.Click
         Dim j, i As Integer
-        Dim s11fds As ListViewItem
-        For Each s11fds In ListView1.Items
-            If s11fds.Selected = True Then
-                j = s11fds.Index
+        Dim item As ListViewItem
+        For Each item In ListView1.Items
+            If item.Selected = True Then
+                j = item.Index
                 Exit For
             End If
         Next
