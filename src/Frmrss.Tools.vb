@@ -59,10 +59,7 @@ Partial Public Class Frmrss
         Try
             For i As Integer = 0 To updatedataset.Tables(0).Rows.Count - 1
                 If chkexsitfile(Application.StartupPath & updatedataset.Tables("file").Rows(i).Item("target")) Then
-                    Dim curfilepath As String = Application.StartupPath & updatedataset.Tables("file").Rows(i).Item("target")
                     If IIf(Not IsDBNull(updatedataset.Tables("file").Rows(i).Item("version")), updatedataset.Tables("file").Rows(i).Item("version"), "") <> "" Then
-                        curfilepath = getcurversion(Application.StartupPath & updatedataset.Tables("file").Rows(i).Item("target"))
-                        curfilepath = updatedataset.Tables("file").Rows(i).Item("version")
                         If getcurversion(Application.StartupPath & updatedataset.Tables("file").Rows(i).Item("target")) = updatedataset.Tables("file").Rows(i).Item("version") Then
                             updatedataset.Tables("file").Rows(i).Delete()
                             chkupdatemethod()
@@ -143,7 +140,7 @@ Partial Public Class Frmrss
                 Exit Sub
             End If
 
-            If MessageBox.Show("本软件有文件需要更新，为确保系统拥有最新功能，建议您及时更新！" & Environment.NewLine.ToString & "您确信要更新吗？", "信息提示", System.Windows.Forms.MessageBoxButtons.YesNo, System.Windows.Forms.MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+            If MessageBox.Show("本软件有文件需要更新，为确保系统拥有最新功能，建议您及时更新！" & Environment.NewLine & "您确信要更新吗？", "信息提示", System.Windows.Forms.MessageBoxButtons.YesNo, System.Windows.Forms.MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 Me.Close()
                 Dim updateexepath As String = Application.StartupPath & "\Autoupdate.exe"
                 System.Diagnostics.Process.Start(updateexepath)

@@ -15,7 +15,7 @@ Partial Public Class Frmrss
         ' step can leave variables holding values from an earlier step or item.
         On Error Resume Next
         ToolStripStatusLabel1.Text = "正在读取相RSS内容项"
-        Dim mymaxd, myd As String
+        Dim myd As String
         Dim myds As DataSet
         Dim xnl As XmlNodeList
         Dim i As Integer
@@ -27,14 +27,12 @@ Partial Public Class Frmrss
         ritem = New rssitem
         Dim updatetime, pubdate, lastupdatetime As Date
         xnl = xd.SelectNodes("/rss/channel")
-        mymaxd = "0"
         updatetime = "#01 Jan 2004 00:00:00#"
         lastupdatetime = "#01 Jan 2004 00:00:00#"
         pubdate = "#01 Jan 2004 00:00:00#"
         ritem.sitename = Trim(xnl(0)("title").InnerText)
         Dim s3 As String
         Dim mdr As OleDb.OleDbDataReader
-        s3 = ritem.sitename
         s3 = "select updatetime from rss where id = " & pid & " and type='频道'"
         mdr = getdr(s3)
         If mdr.Read Then
@@ -44,13 +42,13 @@ Partial Public Class Frmrss
         End If
         mdr.Close()
         '创建单条纪录
-        Dim n, ss, sqlss As String
+        Dim ss, sqlss As String
         xnl = xd.SelectNodes("/rss/channel/item")
         For i = 0 To xnl.Count - 1
             Dim n4 As XmlNode
             n4 = xnl(i).Item("link")
             If Not IsNothing(n4) Then
-                ritem.link = n4.InnerText.ToString
+                ritem.link = n4.InnerText
             Else
                 ritem.link = ""
             End If
@@ -63,7 +61,7 @@ Partial Public Class Frmrss
             End If
             If Not IsNothing(n4) Then
 
-                ritem.pubDate = Trim(n4.InnerText.ToString)
+                ritem.pubDate = Trim(n4.InnerText)
             Else
                 ritem.pubDate = ""
             End If
@@ -84,7 +82,7 @@ Partial Public Class Frmrss
                     End If
                     n4 = xnl(i).Item("title")
                     If Not IsNothing(n4) Then
-                        ritem.title = Trim(n4.InnerText.ToString)
+                        ritem.title = Trim(n4.InnerText)
                     Else
                         ritem.title = ""
                     End If
@@ -95,7 +93,7 @@ Partial Public Class Frmrss
                         n4 = xnl(i).Item("author")
                     End If
                     If Not IsNothing(n4) Then
-                        ritem.author = Trim(n4.InnerText.ToString)
+                        ritem.author = Trim(n4.InnerText)
                     Else
                         ritem.author = ""
                     End If
@@ -103,7 +101,7 @@ Partial Public Class Frmrss
 
                     n4 = xnl(i).Item("category")
                     If Not IsNothing(n4) Then
-                        ritem.category = Trim(n4.InnerText.ToString)
+                        ritem.category = Trim(n4.InnerText)
                     Else
                         ritem.category = ""
                     End If
@@ -137,8 +135,6 @@ Partial Public Class Frmrss
         ' The channel mark only moves forward. The next load then inserts just items dated after
         ' the newest one seen here.
         If lastupdatetime > updatetime Then
-            Dim sup As String
-            sup = "update rss set updatetime='" & lastupdatetime & "' where id=" & pid & " and type='频道'"
             exenoquery("update rss set updatetime='" & lastupdatetime & "' where id=" & pid & " and type='频道'")
         End If
 
@@ -150,12 +146,10 @@ Partial Public Class Frmrss
         myds = New DataSet
         ExecuteSQL(myd, "item", myds)
         i = 0
-        Dim n3 As String
         For Each dr In myds.Tables(0).Rows
             itm = New ListViewItem
             ' The first column is the row position, not the database id.
             itm.SubItems(0).Text = i.ToString
-            n3 = dr("title").ToString
             itm.SubItems.Add(Trim(dr("title").ToString))
             itm.SubItems.Add(Trim(dr("author").ToString))
             itm.SubItems.Add(Trim(dr("pubDate").ToString))
@@ -167,7 +161,6 @@ Partial Public Class Frmrss
             ' field 1 as the url, so this order must stay.
             itm.Tag = Trim(dr("id").ToString) & "|" & Trim(dr("link").ToString)
             itm.ToolTipText = Trim(dr("id").ToString) & "|" & Trim(dr("link").ToString)
-            n3 = Trim(dr("link").ToString)
             ListView1.Items.Add(itm)
             i += 1
         Next
@@ -711,7 +704,7 @@ Partial Public Class Frmrss
                 ' Tag layout is "id|type|url|pclassid". The gets calls elsewhere read field 0 as
                 ' the id, 1 as the type, 2 as the address and 3 as the parent id.
                 Nd.Tag = dr.Item("id").ToString & "|" & dr.Item("type").ToString & _
-                    "|" & IIf(Not IsDBNull(dr.Item("URL").ToString), dr.Item("URL").ToString, "") & "|" & dr.Item("pclassid").ToString
+                    "|" & dr.Item("URL").ToString & "|" & dr.Item("pclassid").ToString
                 If dr.Item("type").ToString = "分组" Then
                     Nd.ImageIndex = 19
                     Nd.SelectedImageIndex = 2

@@ -41,7 +41,6 @@ Public Class Frmset
     Private Sub Frmset_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim regkey As RegistryKey
         Dim runvalue As String = ""
-        Dim str As String = ""
         regkey = Registry.CurrentUser.OpenSubKey("SOFTWARE\\doudourss", True)
         If regkey IsNot Nothing Then
             ' A missing value comes back as Nothing, which is not equal to "1", so the box stays

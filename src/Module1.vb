@@ -111,7 +111,6 @@ Module Module1
     ''' </summary>
     Public Function gets(ByVal s As String, ByVal i As Integer) As String
         Dim ss() As String = Split(s, "|")
-        Dim sss As String = ss(i)
-        Return sss
+        Return ss(i)
     End Function
 End Module
