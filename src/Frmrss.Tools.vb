@@ -13,7 +13,7 @@ Partial Public Class Frmrss
         Dim updatexmlpath As String = ""
         updatedataset.Clear()
         Try
-            'a.去取服务器端的更新文件，并放到程序目录文件夹中。
+            '去取服务器端的更新文件，并放到程序目录文件夹中。
             If Not My.Computer.FileSystem.DirectoryExists(tempfolder) Then '检查该路径是否存在,不存在就创建 
                 My.Computer.FileSystem.CreateDirectory(tempfolder)
             End If
@@ -113,7 +113,7 @@ Partial Public Class Frmrss
         Dim updatexmlpath As String = ""
         updatedataset.Clear()
         Try
-            'a.去取服务器端的更新文件，并放到程序目录文件夹中。
+            '去取服务器端的更新文件，并放到程序目录文件夹中。
             If Not My.Computer.FileSystem.DirectoryExists(tempfolder) Then '检查该路径是否存在,不存在就创建 
                 My.Computer.FileSystem.CreateDirectory(tempfolder)
             End If
