@@ -200,7 +200,7 @@ Partial Public Class Frmrss
         If ToolStripTextBox1.Text.Trim <> "" Then
             Dim SQLs As String = "select * from rssitem where title like '%" & Trim(ToolStripTextBox1.Text).Replace("'", "''") & "%' order by pubdate desc"
             Dim Dss As New DataSet
-            ExecuteSQL(SQLs, "item", Dss)
+            If Not ExecuteSQL(SQLs, "item", Dss) Then Exit Sub
             Dim ii As Integer = 0
             ListView1.Items.Clear()
             For Each dr As DataRow In Dss.Tables(0).Rows

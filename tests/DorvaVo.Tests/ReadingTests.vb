@@ -103,6 +103,10 @@ Public Class ReadingTests
                    f.ToolStripTextBox1.Text = "一"
                    f.ToolStripButton24.PerformClick()
                    Assert.Equal({"一|甲|03/05/2024 10:00:00"}, Listed(f))
+                   exenoquery("drop table rssitem")
+                   f.ToolStripButton24.PerformClick()
+                   Assert.Equal(1, Said.Count)
+                   Assert.Equal({"一|甲|03/05/2024 10:00:00"}, Listed(f))
                End Sub)
     End Sub
 
