@@ -740,6 +740,7 @@ Partial Public Class Frmrss
         If regkey IsNot Nothing AndAlso regkey.GetValue("update") = "1" Then
             loadupdate()
         End If
+        If regkey IsNot Nothing Then regkey.Close()
     End Sub
     Private Sub TreeView1_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
         If gets(e.Node.Tag, 1) = "频道" Then
